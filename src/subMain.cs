@@ -1,7 +1,5 @@
-using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Windows.Forms;
-using Microsoft.VisualBasic;
 
 namespace TaskSchedulerManager
 {
@@ -26,10 +24,8 @@ namespace TaskSchedulerManager
                         objFrmMain.Opacity = 0;
                     }
                 }
-                catch (Exception ex)
+                catch (Exception)
                 {
-                    ProjectData.SetProjectError(ex);
-                    ProjectData.ClearProjectError();
                 }
             }
             else
